@@ -1307,6 +1307,24 @@ Partial Public Class CustomStartMenu
         Return System.Drawing.Graphics.FromImage(New Bitmap(1, 1)).MeasureString(FromString, Font).Width
     End Function
 
+    ''' <summary>
+    ''' Funktion die die Höhe des oberen oder unteren Bereichs anhand der Schriftgröße und der Grafik ermittelt
+    ''' </summary>
+    ''' <param name="Font">Schriftart des Bereichs</param>
+    ''' <param name="oImage">Grafik des Bereichs oder Nothing</param>
+    ''' <returns>Höhe des Bereichs als Integer</returns>
+    ''' <remarks></remarks>
+    Private Function GetAreaHeight(ByVal Font As Font, ByVal oImage As Image) As Integer
+        ' Two pixels per point of the font size, or the image height where that is taller, plus a
+        ' margin of 9 pixels. Example: a 12 point font gives 33 and a 10 point font 29, as in the
+        ' designer; a 32 pixel image with the 12 point font gives 41.
+        Dim iHeight As Integer = CInt(Font.SizeInPoints * 2)
+        If Not IsNothing(oImage) Then
+            iHeight = Math.Max(iHeight, oImage.Height)
+        End If
+        Return iHeight + 9
+    End Function
+
 #End Region
 
 #End Region
@@ -1609,6 +1627,57 @@ Partial Public Class CustomStartMenu
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Funktion die den oberen oder unteren Bereich mit Farbverlauf, Rahmen, Grafik und Text zeichnet
+    ''' </summary>
+    ''' <param name="oRectangle">Rechteck des Bereichs</param>
+    ''' <param name="oImage">Grafik des Bereichs oder Nothing</param>
+    ''' <param name="e">PaintEventArgs</param>
+    ''' <returns>Rechteck der gezeichneten Grafik, ohne Grafik Rectangle.Empty</returns>
+    ''' <remarks></remarks>
+    Private Function DrawArea(ByVal oRectangle As Rectangle, ByVal GradientColor1 As Color, ByVal GradientColor2 As Color, ByVal GradientOrientation As eGradientOrientation, ByVal BorderStyle As e3DBorderStyle, ByVal oImage As Image, ByVal Text As String, ByVal Font As Font, ByVal ForeColor As Color, ByVal e As System.Windows.Forms.PaintEventArgs) As Rectangle
+        Dim ImageRect As Rectangle = Rectangle.Empty
+        Try
+            If GradientColor1 = GradientColor2 Then
+                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B)), oRectangle)
+            Else
+                Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+
+                Select Case GradientOrientation
+                    Case eGradientOrientation.Horizontal
+                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                    Case eGradientOrientation.Vertical
+                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                    Case eGradientOrientation.ForwardDiagonal
+                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                    Case eGradientOrientation.BackwardDiagonal
+                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                End Select
+
+                e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
+            End If
+            ControlPaint.DrawBorder3D(e.Graphics, oRectangle, BorderStyle)
+
+            ' Die Grafik wird links in einem Quadrat mit der Höhe des Bereichs zentriert, der Text
+            ' im Rest des Bereichs.
+            Dim TextRect As Rectangle = oRectangle
+            If Not IsNothing(oImage) Then
+                Dim ImageSquare As New Rectangle(oRectangle.X, oRectangle.Y, oRectangle.Height, oRectangle.Height)
+                ImageRect = New Rectangle(ImagePointX(ImageSquare, oImage), ImagePointY(ImageSquare, oImage), oImage.Width, oImage.Height)
+                e.Graphics.DrawImage(oImage, ImageRect)
+                TextRect = New Rectangle(ImageSquare.Right, oRectangle.Y, oRectangle.Width - ImageSquare.Width, oRectangle.Height)
+            End If
+
+            If Not String.IsNullOrEmpty(Text) Then
+                Dim TextPoint As New PointF(CSng(TextRect.X + (TextRect.Width - GetStringWidth(Text, Font)) / 2), CSng(TextRect.Y + (TextRect.Height - GetStringHeight(Text, Font)) / 2))
+                e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), TextPoint)
+            End If
+        Catch ex As Exception
+            'Nichts ausführen, da ansonsten der Load-Vorgang des Controls abgebrochen wird und eine Exception ausgelöst wird.
+        End Try
+        Return ImageRect
+    End Function
+
 #End Region
 
     Public Sub New()
@@ -1618,6 +1687,44 @@ Partial Public Class CustomStartMenu
     End Sub
 
 #Region "ControlEvents"
+
+    ''' <summary>
+    ''' Lays out the top area, bottom area and entries inside Padding, keeps their rectangles for
+    ''' the mouse handlers and draws them: areas, sidebar, entries, then the control's border.
+    ''' </summary>
+    Private Sub CustomStartMenu_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+        Try
+            Dim iWidth As Integer = Me.ClientSize.Width - Me.Padding.Horizontal
+            Dim iBottomHeight As Integer = GetAreaHeight(BottomAreaFont, BottomAreaImage)
+            TopAreaRect = New Rectangle(Me.Padding.Left, Me.Padding.Top, iWidth, GetAreaHeight(TopAreaFont, TopAreaImage))
+            BottomAreaRect = New Rectangle(Me.Padding.Left, Me.ClientSize.Height - Me.Padding.Bottom - iBottomHeight, iWidth, iBottomHeight)
+
+            TopAreaImageRect = DrawArea(TopAreaRect, TopAreaGradientColor1, TopAreaGradientColor2, TopAreaGradientOrientation, TopAreaBorderStyle3D, TopAreaImage, TopAreaText, TopAreaFont, TopAreaForeColor, e)
+            DrawArea(BottomAreaRect, BottomAreaGradientColor1, BottomAreaGradientColor2, BottomAreaGradientOrientation, BottomAreaBorderStyle3D, BottomAreaImage, BottomAreaText, BottomAreaFont, BottomAreaTextForeColor, e)
+            DrawSideBar(TopAreaRect, BottomAreaRect, e)
+
+            ' The entries start one pixel right of the sidebar and at its top, one pixel apart, each
+            ' high enough for its icon and its MenuFont text.
+            MenuRectanglesText = Split(MenuTextArray, MenuTextArrayDelimitor)
+            ReDim MenuRectangles(MenuCount - 1)
+            Dim iMenuHeight As Integer = Math.Max(MenuImageSize, MenuFont.Height) + 8
+            Dim iMenuX As Integer = SideBarRect.Right + 1
+            For I As Integer = 0 To MenuCount - 1
+                MenuRectangles(I) = New Rectangle(iMenuX, SideBarRect.Y + I * (iMenuHeight + 1), Me.ClientSize.Width - Me.Padding.Right - iMenuX, iMenuHeight)
+                If I = DisabledMenuIndex Then
+                    DrawDisabledMenü(MenuRectangles(I), I, e)
+                ElseIf I = CurrentMenuIndex Then
+                    DrawMouseMoveMenu(MenuRectangles(I), I, CurrentMenuMouseDown, e)
+                Else
+                    DrawDefaultMenü(MenuRectangles(I), I, e)
+                End If
+            Next
+
+            ControlPaint.DrawBorder3D(e.Graphics, Me.ClientRectangle, BorderStyle3D)
+        Catch ex As Exception
+            'Nichts ausführen, da ansonsten der Load-Vorgang des Controls abgebrochen wird und eine Exception ausgelöst wird.
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Refresh invalidates and repaints synchronously, so each resize step redraws at once.
