@@ -17,6 +17,14 @@ Public Class Form1Tests
         MenuOf(form).Refresh()
     End Sub
 
+    ''' <summary>A new Form1, shown, with its menu opened by the Start button.</summary>
+    Private Shared Function OpenMenu() As CustomApplicationStartMenu.Form1
+        Dim form As New CustomApplicationStartMenu.Form1()
+        form.Show()
+        PressStart(form)
+        Return form
+    End Function
+
     ''' <summary>
     ''' Runs action while a timer closes every other open form (the message boxes) and returns
     ''' their titles, so that no test waits on a modal box.
@@ -94,22 +102,18 @@ Public Class Form1Tests
 
     <Test>
     Public Sub StartButtonShowsThenHidesTheMenuAndHidesTheLabel()
-        Using form As New CustomApplicationStartMenu.Form1()
-            form.Show()
+        Using form = OpenMenu()
+            Assert.IsTrue(MenuOf(form).Visible)
             LabelOf(form).Visible = True
             PressStart(form)
-            Assert.IsTrue(MenuOf(form).Visible)
-            Assert.IsFalse(LabelOf(form).Visible)
-            PressStart(form)
             Assert.IsFalse(MenuOf(form).Visible)
+            Assert.IsFalse(LabelOf(form).Visible)
         End Using
     End Sub
 
     <Test>
     Public Sub HoverShowsTheEntrysDetailsBesideTheMenuAndHidesOffTheEntries()
-        Using form As New CustomApplicationStartMenu.Form1()
-            form.Show()
-            PressStart(form)
+        Using form = OpenMenu()
             Dim menu = MenuOf(form), label = LabelOf(form)
             menu.DisabledMenuIndex = 0
 
@@ -132,9 +136,7 @@ Public Class Form1Tests
 
     <Test>
     Public Sub EntryClickShowsItsBoxThenHidesTheMenuAndDisablesTheEntry()
-        Using form As New CustomApplicationStartMenu.Form1()
-            form.Show()
-            PressStart(form)
+        Using form = OpenMenu()
             Dim menu = MenuOf(form)
             CollectionAssert.AreEqual({"2. Menü-Eintrag"}, Boxes(Sub() Click(menu, EntryCenter(menu, 1))))
             Assert.IsFalse(menu.Visible)
@@ -149,9 +151,7 @@ Public Class Form1Tests
 
     <Test>
     Public Sub TopImageClickShowsDateAndTimeThenHidesMenuAndLabel()
-        Using form As New CustomApplicationStartMenu.Form1()
-            form.Show()
-            PressStart(form)
+        Using form = OpenMenu()
             Dim menu = MenuOf(form)
             Mouse(menu, "OnMouseMove", EntryCenter(menu, 0))
             Dim image = menu.TopAreaImageRect
@@ -164,9 +164,7 @@ Public Class Form1Tests
 
     <Test>
     Public Sub ClickOnTheFormHidesMenuAndLabel()
-        Using form As New CustomApplicationStartMenu.Form1()
-            form.Show()
-            PressStart(form)
+        Using form = OpenMenu()
             Mouse(MenuOf(form), "OnMouseMove", EntryCenter(MenuOf(form), 0))
             Raise(form, "OnClick", EventArgs.Empty)
             Assert.IsFalse(MenuOf(form).Visible)
