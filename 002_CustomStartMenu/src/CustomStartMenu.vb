@@ -1292,7 +1292,9 @@ Partial Public Class CustomStartMenu
         ' Measures on a Graphics made from a 1x1 bitmap, so it also works outside a paint event.
         ' The Single height is rounded to Integer, for example 18.4 becomes 18. MeasureString adds
         ' some padding around the glyphs, so the result is a little taller than the visible text.
-        Return System.Drawing.Graphics.FromImage(New Bitmap(1, 1)).MeasureString(FromString, Font).Height
+        Using oBitmap As New Bitmap(1, 1), oGraphics As Graphics = System.Drawing.Graphics.FromImage(oBitmap)
+            Return oGraphics.MeasureString(FromString, Font).Height
+        End Using
     End Function
 
     ''' <summary>
@@ -1304,7 +1306,9 @@ Partial Public Class CustomStartMenu
     ''' <remarks></remarks>
     Private Function GetStringWidth(ByVal FromString As String, ByVal Font As Font) As Integer
         ' The same measurement for the width, with the Single result rounded the same way.
-        Return System.Drawing.Graphics.FromImage(New Bitmap(1, 1)).MeasureString(FromString, Font).Width
+        Using oBitmap As New Bitmap(1, 1), oGraphics As Graphics = System.Drawing.Graphics.FromImage(oBitmap)
+            Return oGraphics.MeasureString(FromString, Font).Width
+        End Using
     End Function
 
     ''' <summary>
@@ -1357,7 +1361,9 @@ Partial Public Class CustomStartMenu
                 ' FromArgb with 255 forces full opacity and drops the configured alpha. Every fill
                 ' in this control does the same; Color.Transparent, ARGB 0,255,255,255, is painted
                 ' as opaque white.
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B)), SideBarRect)
+                Using oBrush As New SolidBrush(Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B))
+                    e.Graphics.FillRectangle(oBrush, SideBarRect)
+                End Using
                 ' An e3DBorderStyle is passed where Border3DStyle is expected, so it is taken by
                 ' its numeric value. Both enums must keep equal numbers.
                 ControlPaint.DrawBorder3D(e.Graphics, SideBarRect, SideBarBorderStyle3D)
@@ -1378,6 +1384,7 @@ Partial Public Class CustomStartMenu
                 End Select
 
                 e.Graphics.FillRectangle(eBrushStyle3D, SideBarRect)
+                eBrushStyle3D.Dispose()
 
                 ControlPaint.DrawBorder3D(e.Graphics, SideBarRect, SideBarBorderStyle3D)
             End If
@@ -1399,7 +1406,9 @@ Partial Public Class CustomStartMenu
             ' The disabled entry always gets a flat border, whatever the configured border styles
             ' are.
             If DisabledMenuGradientColor1 = DisabledMenuGradientColor2 Then
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B)), oRectangle)
+                Using oBrush As New SolidBrush(Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B))
+                    e.Graphics.FillRectangle(oBrush, oRectangle)
+                End Using
                 ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Flat)
             Else
                 Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
@@ -1418,6 +1427,7 @@ Partial Public Class CustomStartMenu
                 End Select
 
                 e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
+                eBrushStyle3D.Dispose()
 
                 ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Flat)
             End If
@@ -1429,16 +1439,17 @@ Partial Public Class CustomStartMenu
                 ' below.
                 If Not IsNothing(Me.ImageList) AndAlso iCurrentMenu <= Me.ImageList.Images.Count - 1 AndAlso Not IsNothing(Me.ImageList.Images(iCurrentMenu)) Then
                     ' The icon is scaled to a MenuImageSize square regardless of its aspect ratio.
-                    Dim oImage As Image = New Bitmap(Me.ImageList.Images(iCurrentMenu), MenuImageSize, MenuImageSize)
-                    ' Grafik zeichnen
-                    ' horizontale Position der ImageList berechnen
-                    Dim ImageHPos As New PointF(CSng(SideBarRect.X + SideBarRect.Width / 2 - oImage.Height / 2 - 1), CSng(oRectangle.Y + oRectangle.Height / 2 - oImage.Height / 2 - 1))
-                    ' X is centered on the sidebar using the image height, which equals the width
-                    ' only because of the square scaling above. The extra -1 in the point shifts
-                    ' the icon one pixel up and left compared with a normal entry. Example:
-                    ' sidebar X 0 and width 24, entry Y 100 and height 30, icon 16 give (3, 106)
-                    ' here and (4, 107) in DrawDefaultMenü.
-                    e.Graphics.DrawImage(oImage, ImageHPos)
+                    Using oImage As Image = New Bitmap(Me.ImageList.Images(iCurrentMenu), MenuImageSize, MenuImageSize)
+                        ' Grafik zeichnen
+                        ' horizontale Position der ImageList berechnen
+                        Dim ImageHPos As New PointF(CSng(SideBarRect.X + SideBarRect.Width / 2 - oImage.Height / 2 - 1), CSng(oRectangle.Y + oRectangle.Height / 2 - oImage.Height / 2 - 1))
+                        ' X is centered on the sidebar using the image height, which equals the width
+                        ' only because of the square scaling above. The extra -1 in the point shifts
+                        ' the icon one pixel up and left compared with a normal entry. Example:
+                        ' sidebar X 0 and width 24, entry Y 100 and height 30, icon 16 give (3, 106)
+                        ' here and (4, 107) in DrawDefaultMenü.
+                        e.Graphics.DrawImage(oImage, ImageHPos)
+                    End Using
 
                 End If
             Catch ex As Exception
@@ -1458,7 +1469,9 @@ Partial Public Class CustomStartMenu
                         ' entry X 28, Y 100, height 30 and a text height of 16 give the point (33,
                         ' 107).
                         Dim TextPoint As New PointF(CInt(Me.Padding.Left + oRectangle.X + 2), CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
-                        e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFont, New SolidBrush(DisabledMenuForeColor), TextPoint)
+                        Using oBrush As New SolidBrush(DisabledMenuForeColor)
+                            e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFont, oBrush, TextPoint)
+                        End Using
                     End If
 
                 End If
@@ -1480,7 +1493,9 @@ Partial Public Class CustomStartMenu
     Private Sub DrawDefaultMenü(ByVal oRectangle As Rectangle, ByVal iCurrentMenu As Integer, ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
             If MenuGradientColor1 = MenuGradientColor2 Then
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B)), oRectangle)
+                Using oBrush As New SolidBrush(Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B))
+                    e.Graphics.FillRectangle(oBrush, oRectangle)
+                End Using
                 ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Flat)
             Else
                 Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
@@ -1499,17 +1514,19 @@ Partial Public Class CustomStartMenu
                 ' The gradient path draws no border here; only the solid path above adds the flat
                 ' one.
                 e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
+                eBrushStyle3D.Dispose()
 
             End If
 
             ' wenn eine Grafik vorhanden ist diese zeichnen
             Try
                 If Not IsNothing(Me.ImageList) AndAlso iCurrentMenu <= Me.ImageList.Images.Count - 1 AndAlso Not IsNothing(Me.ImageList.Images(iCurrentMenu)) Then
-                    Dim oImage As Image = New Bitmap(Me.ImageList.Images(iCurrentMenu), MenuImageSize, MenuImageSize)
-                    ' Grafik zeichnen
-                    ' horizontale Position der ImageList berechnen
-                    Dim ImageHPos As New PointF(CSng(SideBarRect.X + SideBarRect.Width / 2 - oImage.Height / 2), CSng(oRectangle.Y + oRectangle.Height / 2 - oImage.Height / 2))
-                    e.Graphics.DrawImage(oImage, ImageHPos)
+                    Using oImage As Image = New Bitmap(Me.ImageList.Images(iCurrentMenu), MenuImageSize, MenuImageSize)
+                        ' Grafik zeichnen
+                        ' horizontale Position der ImageList berechnen
+                        Dim ImageHPos As New PointF(CSng(SideBarRect.X + SideBarRect.Width / 2 - oImage.Height / 2), CSng(oRectangle.Y + oRectangle.Height / 2 - oImage.Height / 2))
+                        e.Graphics.DrawImage(oImage, ImageHPos)
+                    End Using
                 End If
             Catch ex As Exception
             End Try
@@ -1521,7 +1538,9 @@ Partial Public Class CustomStartMenu
 
                     If Not String.IsNullOrEmpty(MenuRectanglesText(iCurrentMenu)) Then
                         Dim TextPoint As New PointF(CInt(Me.Padding.Left + oRectangle.X + 2), CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
-                        e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFont, New SolidBrush(MenuForeColor), TextPoint)
+                        Using oBrush As New SolidBrush(MenuForeColor)
+                            e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFont, oBrush, TextPoint)
+                        End Using
                     End If
 
                 End If
@@ -1544,11 +1563,13 @@ Partial Public Class CustomStartMenu
     Private Sub DrawMouseMoveMenu(ByVal oRectangle As Rectangle, ByVal iCurrentMenu As Integer, ByVal bMouseDown As Boolean, ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
             If MenuGradientColorMouseMove1 = MenuGradientColorMouseMove2 Then
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B)), oRectangle)
+                Using oBrush As New SolidBrush(Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B))
+                    e.Graphics.FillRectangle(oBrush, oRectangle)
+                End Using
                 If Not bMouseDown Then
                     ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Bump)
                 Else
-                    ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Bump)
+                    ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Sunken)
                 End If
             Else
                 If Not bMouseDown Then
@@ -1566,6 +1587,7 @@ Partial Public Class CustomStartMenu
                     End Select
 
                     e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
+                    eBrushStyle3D.Dispose()
 
                     ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Bump)
                 Else
@@ -1586,6 +1608,7 @@ Partial Public Class CustomStartMenu
                     End Select
 
                     e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
+                    eBrushStyle3D.Dispose()
                     ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Bump)
                 End If
             End If
@@ -1593,13 +1616,14 @@ Partial Public Class CustomStartMenu
             ' wenn eine Grafik vorhanden ist diese zeichnen
             Try
                 If Not IsNothing(Me.ImageList) AndAlso iCurrentMenu <= Me.ImageList.Images.Count - 1 AndAlso Not IsNothing(Me.ImageList.Images(iCurrentMenu)) Then
-                    Dim oImage As Image = New Bitmap(Me.ImageList.Images(iCurrentMenu), MenuImageSize, MenuImageSize)
-                    ' Grafik zeichnen
-                    ' horizontale Position der ImageList berechnen
-                    Dim ImageHPos As New PointF(CSng(SideBarRect.X + SideBarRect.Width / 2 - oImage.Height / 2 - 1), CSng(oRectangle.Y + oRectangle.Height / 2 - oImage.Height / 2 - 1))
-                    ' The point above uses the same one-pixel up-left offset as the disabled
-                    ' entry.
-                    e.Graphics.DrawImage(oImage, ImageHPos)
+                    Using oImage As Image = New Bitmap(Me.ImageList.Images(iCurrentMenu), MenuImageSize, MenuImageSize)
+                        ' Grafik zeichnen
+                        ' horizontale Position der ImageList berechnen
+                        Dim ImageHPos As New PointF(CSng(SideBarRect.X + SideBarRect.Width / 2 - oImage.Height / 2 - 1), CSng(oRectangle.Y + oRectangle.Height / 2 - oImage.Height / 2 - 1))
+                        ' The point above uses the same one-pixel up-left offset as the disabled
+                        ' entry.
+                        e.Graphics.DrawImage(oImage, ImageHPos)
+                    End Using
                 End If
             Catch ex As Exception
             End Try
@@ -1614,7 +1638,9 @@ Partial Public Class CustomStartMenu
                         ' Drawn with MenuFontMouseMove, while the point above is centered with
                         ' MenuFont's height. The vertical position is therefore the one a normal
                         ' entry would get.
-                        e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFontMouseMove, New SolidBrush(MenuForeColorMouseMove), TextPoint)
+                        Using oBrush As New SolidBrush(MenuForeColorMouseMove)
+                            e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFontMouseMove, oBrush, TextPoint)
+                        End Using
                     End If
 
                 End If
@@ -1639,7 +1665,9 @@ Partial Public Class CustomStartMenu
         Dim ImageRect As Rectangle = Rectangle.Empty
         Try
             If GradientColor1 = GradientColor2 Then
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B)), oRectangle)
+                Using oBrush As New SolidBrush(Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B))
+                    e.Graphics.FillRectangle(oBrush, oRectangle)
+                End Using
             Else
                 Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
@@ -1655,6 +1683,7 @@ Partial Public Class CustomStartMenu
                 End Select
 
                 e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
+                eBrushStyle3D.Dispose()
             End If
             ControlPaint.DrawBorder3D(e.Graphics, oRectangle, BorderStyle)
 
@@ -1670,7 +1699,9 @@ Partial Public Class CustomStartMenu
 
             If Not String.IsNullOrEmpty(Text) Then
                 Dim TextPoint As New PointF(CSng(TextRect.X + (TextRect.Width - GetStringWidth(Text, Font)) / 2), CSng(TextRect.Y + (TextRect.Height - GetStringHeight(Text, Font)) / 2))
-                e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), TextPoint)
+                Using oBrush As New SolidBrush(ForeColor)
+                    e.Graphics.DrawString(Text, Font, oBrush, TextPoint)
+                End Using
             End If
         Catch ex As Exception
             'Nichts ausführen, da ansonsten der Load-Vorgang des Controls abgebrochen wird und eine Exception ausgelöst wird.
