@@ -1347,13 +1347,13 @@ Partial Public Class CustomStartMenu
             ' This is the gap between the two areas less two pixels. Example: TopRectangle Y 0 and
             ' height 60 with BottomRectangle Y 300 gives 300 - 60 - 2 = 238. With the top edge at
             ' 61 below, the strip ends at 299, leaving one free pixel against each area.
-            Dim c As Integer = BottomRectangle.Y - (TopRectangle.Y + TopRectangle.Height) - 2
+            Dim iSideBarHeight As Integer = BottomRectangle.Y - (TopRectangle.Y + TopRectangle.Height) - 2
             ' The top edge comes from the TopAreaRect property while the height comes from the
             ' TopRectangle parameter, so both must describe the same area for the one-pixel gaps
             ' to hold. SideBarWidth may be 0. The solid fill then draws nothing, while the
             ' gradient brush constructor throws on the empty rectangle and the Catch leaves the
             ' strip unpainted.
-            SideBarRect = New Rectangle(Me.Padding.Left, TopAreaRect.Y + TopAreaRect.Height + 1, SideBarWidth, c)
+            SideBarRect = New Rectangle(Me.Padding.Left, TopAreaRect.Y + TopAreaRect.Height + 1, SideBarWidth, iSideBarHeight)
             ' Equal colors take a plain solid fill. Color equality also compares the named-color
             ' state, so a named color and the same ARGB value built with FromArgb still take the
             ' gradient path, which looks the same.
