@@ -1368,23 +1368,23 @@ Partial Public Class CustomStartMenu
                 ' its numeric value. Both enums must keep equal numbers.
                 ControlPaint.DrawBorder3D(e.Graphics, SideBarRect, SideBarBorderStyle3D)
             Else
-                Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+                Dim oGradientBrush As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
                 ' There is no Case Else. A value outside eGradientOrientation leaves the brush
                 ' Nothing, and the fill below throws into the Catch.
                 Select Case SideBarGradientOrientation
                     Case eGradientOrientation.Horizontal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                     Case eGradientOrientation.Vertical
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Case eGradientOrientation.ForwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
                     Case eGradientOrientation.BackwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(SideBarRect, Color.FromArgb(255, SideBarGradientColor1.R, SideBarGradientColor1.G, SideBarGradientColor1.B), Color.FromArgb(255, SideBarGradientColor2.R, SideBarGradientColor2.G, SideBarGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
                 End Select
 
-                e.Graphics.FillRectangle(eBrushStyle3D, SideBarRect)
-                eBrushStyle3D.Dispose()
+                e.Graphics.FillRectangle(oGradientBrush, SideBarRect)
+                oGradientBrush.Dispose()
 
                 ControlPaint.DrawBorder3D(e.Graphics, SideBarRect, SideBarBorderStyle3D)
             End If
@@ -1411,23 +1411,23 @@ Partial Public Class CustomStartMenu
                 End Using
                 ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Flat)
             Else
-                Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+                Dim oGradientBrush As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
                 ' The disabled entry shares MenuGradientOrientation with normal entries; only its
                 ' colors are separate.
                 Select Case MenuGradientOrientation
                     Case eGradientOrientation.Horizontal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                     Case eGradientOrientation.Vertical
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Case eGradientOrientation.ForwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
                     Case eGradientOrientation.BackwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, DisabledMenuGradientColor1.R, DisabledMenuGradientColor1.G, DisabledMenuGradientColor1.B), Color.FromArgb(255, DisabledMenuGradientColor2.R, DisabledMenuGradientColor2.G, DisabledMenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
                 End Select
 
-                e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
-                eBrushStyle3D.Dispose()
+                e.Graphics.FillRectangle(oGradientBrush, oRectangle)
+                oGradientBrush.Dispose()
 
                 ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Flat)
             End If
@@ -1498,23 +1498,23 @@ Partial Public Class CustomStartMenu
                 End Using
                 ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Flat)
             Else
-                Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+                Dim oGradientBrush As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
                 Select Case MenuGradientOrientation
                     Case eGradientOrientation.Horizontal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                     Case eGradientOrientation.Vertical
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Case eGradientOrientation.ForwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
                     Case eGradientOrientation.BackwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColor1.R, MenuGradientColor1.G, MenuGradientColor1.B), Color.FromArgb(255, MenuGradientColor2.R, MenuGradientColor2.G, MenuGradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
                 End Select
 
                 ' The gradient path draws no border here; only the solid path above adds the flat
                 ' one.
-                e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
-                eBrushStyle3D.Dispose()
+                e.Graphics.FillRectangle(oGradientBrush, oRectangle)
+                oGradientBrush.Dispose()
 
             End If
 
@@ -1573,42 +1573,42 @@ Partial Public Class CustomStartMenu
                 End If
             Else
                 If Not bMouseDown Then
-                    Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+                    Dim oGradientBrush As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
                     Select Case MenuGradientOrientationMouseMove
                         Case eGradientOrientation.Horizontal
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                         Case eGradientOrientation.Vertical
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                         Case eGradientOrientation.ForwardDiagonal
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
                         Case eGradientOrientation.BackwardDiagonal
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
                     End Select
 
-                    e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
-                    eBrushStyle3D.Dispose()
+                    e.Graphics.FillRectangle(oGradientBrush, oRectangle)
+                    oGradientBrush.Dispose()
 
                     ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Bump)
                 Else
                     ' In the gradient case the two hover colors are swapped while pressed, so the
                     ' gradient runs the other way. That reversal is what sets the pressed look
                     ' apart from plain hover.
-                    Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+                    Dim oGradientBrush As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
                     Select Case MenuGradientOrientationMouseMove
                         Case eGradientOrientation.Horizontal
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                         Case eGradientOrientation.Vertical
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                         Case eGradientOrientation.ForwardDiagonal
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
                         Case eGradientOrientation.BackwardDiagonal
-                            eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                            oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, MenuGradientColorMouseMove2.R, MenuGradientColorMouseMove2.G, MenuGradientColorMouseMove2.B), Color.FromArgb(255, MenuGradientColorMouseMove1.R, MenuGradientColorMouseMove1.G, MenuGradientColorMouseMove1.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
                     End Select
 
-                    e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
-                    eBrushStyle3D.Dispose()
+                    e.Graphics.FillRectangle(oGradientBrush, oRectangle)
+                    oGradientBrush.Dispose()
                     ControlPaint.DrawBorder3D(e.Graphics, oRectangle, Border3DStyle.Bump)
                 End If
             End If
@@ -1669,21 +1669,21 @@ Partial Public Class CustomStartMenu
                     e.Graphics.FillRectangle(oBrush, oRectangle)
                 End Using
             Else
-                Dim eBrushStyle3D As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
+                Dim oGradientBrush As System.Drawing.Drawing2D.LinearGradientBrush = Nothing
 
                 Select Case GradientOrientation
                     Case eGradientOrientation.Horizontal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
                     Case eGradientOrientation.Vertical
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Case eGradientOrientation.ForwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal)
                     Case eGradientOrientation.BackwardDiagonal
-                        eBrushStyle3D = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+                        oGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, Color.FromArgb(255, GradientColor1.R, GradientColor1.G, GradientColor1.B), Color.FromArgb(255, GradientColor2.R, GradientColor2.G, GradientColor2.B), System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
                 End Select
 
-                e.Graphics.FillRectangle(eBrushStyle3D, oRectangle)
-                eBrushStyle3D.Dispose()
+                e.Graphics.FillRectangle(oGradientBrush, oRectangle)
+                oGradientBrush.Dispose()
             End If
             ControlPaint.DrawBorder3D(e.Graphics, oRectangle, BorderStyle)
 
