@@ -1468,7 +1468,7 @@ Partial Public Class CustomStartMenu
                         ' center uses the measured height of MenuFont. Example: Padding.Left 3,
                         ' entry X 28, Y 100, height 30 and a text height of 16 give the point (33,
                         ' 107).
-                        Dim TextPoint As New PointF(CInt(Me.Padding.Left + oRectangle.X + 2), CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
+                        Dim TextPoint As New PointF(Me.Padding.Left + oRectangle.X + 2, CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
                         Using oBrush As New SolidBrush(DisabledMenuForeColor)
                             e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFont, oBrush, TextPoint)
                         End Using
@@ -1537,7 +1537,7 @@ Partial Public Class CustomStartMenu
                 If Not String.IsNullOrEmpty(MenuTextArray) AndAlso iCurrentMenu <= MenuRectanglesText.Length - 1 AndAlso Not IsNothing(MenuRectanglesText(iCurrentMenu)) Then
 
                     If Not String.IsNullOrEmpty(MenuRectanglesText(iCurrentMenu)) Then
-                        Dim TextPoint As New PointF(CInt(Me.Padding.Left + oRectangle.X + 2), CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
+                        Dim TextPoint As New PointF(Me.Padding.Left + oRectangle.X + 2, CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
                         Using oBrush As New SolidBrush(MenuForeColor)
                             e.Graphics.DrawString(MenuRectanglesText(iCurrentMenu), MenuFont, oBrush, TextPoint)
                         End Using
@@ -1634,7 +1634,7 @@ Partial Public Class CustomStartMenu
                 If Not String.IsNullOrEmpty(MenuTextArray) AndAlso iCurrentMenu <= MenuRectanglesText.Length - 1 AndAlso Not IsNothing(MenuRectanglesText(iCurrentMenu)) Then
 
                     If Not String.IsNullOrEmpty(MenuRectanglesText(iCurrentMenu)) Then
-                        Dim TextPoint As New PointF(CInt(Me.Padding.Left + oRectangle.X + 2), CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
+                        Dim TextPoint As New PointF(Me.Padding.Left + oRectangle.X + 2, CSng(oRectangle.Y + (oRectangle.Height / 2 - GetStringHeight(MenuRectanglesText(iCurrentMenu), MenuFont) / 2)))
                         ' Drawn with MenuFontMouseMove, while the point above is centered with
                         ' MenuFont's height. The vertical position is therefore the one a normal
                         ' entry would get.
